@@ -83,7 +83,7 @@ Public Class frmMain
     Private Sub ChiburSql()
 
         Try
-            strConn = "server=db.samplesoft.example;Port=3306; User ID=<USER>; password=<PASSWORD>; database=<DATABASE>;charset = utf8;Connect Timeout=120"
+            strConn = My.Settings.SqlConnectionString
             conS = New MySqlConnection(strConn)
         Catch ex As Exception
         End Try
@@ -91,7 +91,7 @@ Public Class frmMain
 
     Private Sub BdokNeedUpdate()
         On Error Resume Next
-        Dim MyWebRequest As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create("https://downloads.samplesoft.example/CommaTags/Hafala/SqlUpdateEng.txt"), System.Net.HttpWebRequest)
+        Dim MyWebRequest As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(My.Settings.UpdateAddress), System.Net.HttpWebRequest)
         Dim MyWebResponse As System.Net.HttpWebResponse = CType(MyWebRequest.GetResponse(), System.Net.HttpWebResponse)
         Dim MyWebStream As System.IO.StreamReader = New System.IO.StreamReader(MyWebResponse.GetResponseStream())
         Dim PageHtml As String = MyWebStream.ReadToEnd()
