@@ -1,5 +1,3 @@
-Imports MySql.Data.MySqlClient
-
 Public Class FormTests
 
     ' Shows frmMain as the program does; its start-up jobs run in Load.
