@@ -14,7 +14,7 @@ Public Class frmMain
     ''' <summary>
     ''' ChiburSql must run before ShelachToSql and Mumlatz, because it is what replaces conS with a
     ''' connection that has a connection string. BdokNeedUpdate runs before ShelachToSql because
-    ''' btnShidrug.Text is stored as Girsa.
+    ''' lblCurrentVersion.Text is stored as Girsa.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
@@ -69,7 +69,7 @@ Public Class frmMain
             rowS.Item("Mdate") = Today.Date
             ' This is a 24-hour time, for example 14:05.
             rowS.Item("Mtime") = Format(Now, "HH:mm")
-            rowS.Item("Girsa") = btnShidrug.Text
+            rowS.Item("Girsa") = lblCurrentVersion.Text
             dsS.Tables("HosefEntry").Rows.Add(rowS)
             daS.Update(dsS, "HosefEntry")
 
@@ -95,13 +95,15 @@ Public Class frmMain
         Dim MyWebResponse As System.Net.HttpWebResponse = CType(MyWebRequest.GetResponse(), System.Net.HttpWebResponse)
         Dim MyWebStream As System.IO.StreamReader = New System.IO.StreamReader(MyWebResponse.GetResponseStream())
         Dim PageHtml As String = MyWebStream.ReadToEnd()
+        MyWebStream.Close()
+        MyWebResponse.Close()
         Dim ShaTxt As String
         ShaTxt = Application.ProductVersion
         lblCurrentVersion.Text = ShaTxt
-        btnShidrug.Text = PageHtml
+        btnShidrug.Text = PageHtml?.Trim()
         If btnShidrug.Text = "" Then btnShidrug.Text = lblCurrentVersion.Text
-        ' This is an exact string match, so any extra character, such as a trailing line break,
-        ' counts as a different version.
+        ' This is an exact string match once the published text is trimmed, so a trailing line
+        ' break does not count as a different version.
         If btnShidrug.Text = lblCurrentVersion.Text Then
             btnShidrug.Enabled = False
         Else
@@ -114,7 +116,7 @@ Public Class frmMain
         txtShow.Visible = False
         btnCopy.Visible = False
         Ofd.Title = "Choose Text File..."
-        Ofd.Filter = "Text(*.txt)|*.txt|Word(*.doc)|*.doc|Word(*.docx)|*.docx"
+        Ofd.Filter = "Text(*.txt)|*.txt"
         Ofd.ShowDialog()
         ' A cancelled dialog keeps the previous FileName, which is empty on first use. btnShow
         ' then reports that the file does not exist.

@@ -36,10 +36,11 @@ Public Class FormTests
     End Function
 
     <Fact>
-    Public Sub ChooseTextFilePutsThePickedFileInThePathBox()
+    Public Sub ChooseTextFileOffersTextFilesAndPutsThePickedFileInThePathBox()
         Dim path = TextFile("red")
         Using f = Shown()
             Answer(f.btnTextChoose, Sub(dialog)
+                                        Assert.Equal({"Text(*.txt)"}, dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDownList).Items.Cast(Of Object)().Select(Function(i) i.ToString()))
                                         dialog.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                                         dialog.AcceptButton.PerformClick()
                                     End Sub)
@@ -121,7 +122,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub EachStartLogsTheDateTheTimeAndTheRedButtonsText()
+    Public Sub EachStartLogsTheDateTheTimeAndTheVersion()
         Dim log As New DataTable
         Using adapter As New MySqlDataAdapter("SELECT * FROM tblCommaTagsEng", CommaTags.My.Settings.SqlConnectionString)
             adapter.Fill(log)
@@ -133,7 +134,7 @@ Public Class FormTests
                 Dim row = log.Rows(before)
                 Assert.Equal(Today, row("Mdate"))
                 Assert.Matches("^([01][0-9]|2[0-3]):[0-5][0-9]$", row("Mtime"))
-                Assert.Equal(f.btnShidrug.Text, row("Girsa"))
+                Assert.Equal(f.lblCurrentVersion.Text, row("Girsa"))
             End Using
         End Using
     End Sub
