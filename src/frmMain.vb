@@ -97,9 +97,7 @@ Public Class frmMain
         Dim PageHtml As String = MyWebStream.ReadToEnd()
         MyWebStream.Close()
         MyWebResponse.Close()
-        Dim ShaTxt As String
-        ShaTxt = Application.ProductVersion
-        lblCurrentVersion.Text = ShaTxt
+        lblCurrentVersion.Text = Application.ProductVersion
         btnShidrug.Text = PageHtml?.Trim()
         If btnShidrug.Text = "" Then btnShidrug.Text = lblCurrentVersion.Text
         ' This is an exact string match once the published text is trimmed, so a trailing line
